@@ -80,7 +80,7 @@ Public Class Form1
                 Me.Text = dosyadial(flvac.FileNames(0))
                 lbl_baslik.Text = dosyadial(flvac.FileNames(0))
             End If
-            Dim clipsxml As String = "<?xml version=" & Chr(34) & "1.0" & Chr(34) & " encoding=" & Chr(34) & "UFT-8" & Chr(34) & "?>"
+            Dim clipsxml As String = "<?xml version=" & Chr(34) & "1.0" & Chr(34) & " encoding=" & Chr(34) & "UTF-8" & Chr(34) & "?>"
 
 
 
@@ -185,9 +185,9 @@ Public Class Form1
     End Sub
     Public Function dosyadial(ByVal yol As String) As String
         Dim tmp As String = yol
-        ' This keeps the text after the last backslash and removes every case-sensitive ".flv":
-        ' "C:\v\a.flv" gives "a".
-        Dim ayir() As String = tmp.Split("\")
+        ' This keeps the text after the last backslash or slash and removes every case-sensitive
+        ' ".flv": "C:\v\a.flv" and "/v/a.flv" give "a".
+        Dim ayir() As String = tmp.Split("\"c, "/"c)
         tmp = ayir(ayir.Length - 1).Replace(".flv", "")
         Return tmp
     End Function

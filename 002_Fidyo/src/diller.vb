@@ -66,7 +66,7 @@ Public Class diller
         ' language.
         System.IO.File.Copy(CStr(sender.tag), Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\fidyo\dil.xml", True)
         Form1.dilleribindir()
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub diller_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -73,7 +73,7 @@ Public Class hakkinda
     End Sub
 
     Private Sub btn_kapat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_kapat.Click
-        Dispose()
+        Close()
     End Sub
 
     Private Sub hakkinda_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
