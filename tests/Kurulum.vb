@@ -1,0 +1,58 @@
+' The setup (jobs 1 and 2) and the language files it installs.
+Public Class KurulumTests
+    <Test>
+    Public Sub SetupInstallsFidyoAndShowsOneButtonPerLanguage()
+        Directory.Delete("/fidyo", True)
+        Dim kurulum As New fidyo_setup.Form1
+        kurulum.Show()
+        Try
+            Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
+            Assert.That(File.ReadAllBytes("/fidyo/fidyo.exe"), [Is].EqualTo(File.ReadAllBytes(Path.Combine(bin, "Fidyo.exe"))))
+            For Each dll As String In {"Interop.ShockwaveFlashObjects.dll", "AxInterop.ShockwaveFlashObjects.dll", "Interop.IWshRuntimeLibrary.dll"}
+                Assert.That(File.ReadAllBytes("/fidyo/" & dll), [Is].EqualTo(File.ReadAllBytes(Path.Combine(bin, dll))), dll)
+            Next
+            Assert.That(File.Exists("/fidyo/fidyoikon.ico"))
+            Assert.That(Directory.GetFiles("/fidyo/diller").Length, [Is].EqualTo(26))
+
+            Dim dugmeler As IEnumerable(Of Button) = kurulum.Controls.OfType(Of Button)()
+            Assert.That(dugmeler.Count(), [Is].EqualTo(26))
+            Assert.That(dugmeler.First(Function(b) CStr(b.Tag).EndsWith("ja.xml")).Text, [Is].EqualTo("日本語"))
+            Assert.That(dugmeler.First(Function(b) CStr(b.Tag).EndsWith("en_us.xml")).Text, [Is].EqualTo("English (US)"))
+            Assert.That(dugmeler.Count(Function(b) b.Left = 20), [Is].EqualTo(16))
+            Assert.That(dugmeler.Count(Function(b) b.Left = 220), [Is].EqualTo(10))
+            Assert.That(kurulum.Width, [Is].EqualTo(440))
+            Assert.That(kurulum.Icon, [Is].Not.Null)
+        Finally
+            kurulum.Dispose()
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub LanguageButtonWritesDilXmlAndStartsFidyo()
+        Dim kurulum As New fidyo_setup.Form1
+        kurulum.Show()
+        kurulum.Controls.OfType(Of Button)().First(Function(b) b.Text = "Türkçe").PerformClick()
+
+        Assert.That(kurulum.IsDisposed)
+        Assert.That(File.ReadAllBytes("/fidyo/dil.xml"), [Is].EqualTo(File.ReadAllBytes("/fidyo/diller/tr.xml")))
+        ' The started program: a process whose command line names \fidyo\fidyo.exe.
+        Dim baslayan As String = Nothing
+        For i As Integer = 1 To 100
+            baslayan = Directory.GetDirectories("/proc").FirstOrDefault(Function(d) File.Exists(d & "/cmdline") AndAlso File.ReadAllText(d & "/cmdline").Contains("\fidyo\fidyo.exe"))
+            If baslayan IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.That(baslayan, [Is].Not.Null)
+        Process.GetProcessById(CInt(Path.GetFileName(baslayan))).Kill()
+    End Sub
+
+    <Test>
+    Public Sub EveryLanguageFileHoldsEveryKeyTheCodeReads()
+        Dim anahtarlar() As String = {"oynat", "indir", "diller", "hakkinda", "kapat", "hakkindametin", "birdosyasecin", "kayityerisecin", "kaydet", "adres", "dosyaboyutu", "hata", "mesaj1", "mesaj2", "mesaj3", "mesaj4", "mesaj5"}
+        For Each dosya As String In Directory.GetFiles("/fidyo/diller")
+            Dim dil As New Fidyo.cokdil.diloku(dosya)
+            Assert.That(dil.item("dosyaadi"), [Is].EqualTo(Path.GetFileNameWithoutExtension(dosya)))
+            Assert.That(anahtarlar.Where(Function(a) dil.item(a) = ""), [Is].Empty, dosya)
+        Next
+    End Sub
+End Class
