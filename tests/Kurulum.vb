@@ -38,13 +38,22 @@ Public Class KurulumTests
         ' The started program: a process whose command line names \fidyo\fidyo.exe.
         Dim baslayan As String = Nothing
         For i As Integer = 1 To 100
-            baslayan = Directory.GetDirectories("/proc").FirstOrDefault(Function(d) File.Exists(d & "/cmdline") AndAlso File.ReadAllText(d & "/cmdline").Contains("\fidyo\fidyo.exe"))
+            baslayan = Directory.GetDirectories("/proc").FirstOrDefault(Function(d) KomutSatiri(d).Contains("\fidyo\fidyo.exe"))
             If baslayan IsNot Nothing Then Exit For
             Threading.Thread.Sleep(100)
         Next
         Assert.That(baslayan, [Is].Not.Null)
         Process.GetProcessById(CInt(Path.GetFileName(baslayan))).Kill()
     End Sub
+
+    ' A process's command line, or "" where it has none or has ended.
+    Private Function KomutSatiri(ByVal surec As String) As String
+        Try
+            Return File.ReadAllText(surec & "/cmdline")
+        Catch ex As Exception
+            Return ""
+        End Try
+    End Function
 
     <Test>
     Public Sub EveryLanguageFileHoldsEveryKeyTheCodeReads()

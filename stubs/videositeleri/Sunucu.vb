@@ -53,6 +53,7 @@ Module Sunucu
                 Return
             Case "video.google.com/videoplay"
                 id = Deger(adres, "docid")
+                ' The address ends in "?", so the backslash that the resolver leaves on it falls in the query.
                 icerik = "<embed flashvars=""videoUrl\u003d" & Kodla("http://video.google.com/videofile/" & id & ".flv?") & "\"" allowScriptAccess=""always"" />"
             Case "metacafe.com/fplayer.php"
                 id = Deger(adres, "itemID")
