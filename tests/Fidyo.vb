@@ -1,12 +1,15 @@
 Imports System.Xml.Linq
 Imports Fidyo.My
 
-
 Public Class FidyoTests
     Private ana As Fidyo.Form1
+    Private ReadOnly kisayollar() As String = {Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "/fidyo.lnk", "/fidyo.lnk"}
 
     <SetUp>
     Public Sub Ac()
+        For Each eski As String In kisayollar.Concat({"/fidyo.swf"})
+            File.Delete(eski)
+        Next
         Dil("en_us")
         ana = MyProject.Forms.Form1
         ana.Show()
@@ -27,7 +30,7 @@ Public Class FidyoTests
         Assert.That(ana.AxShockwaveFlash1.Movie, [Is].EqualTo("\fidyo.swf"))
         Assert.That(ana.AxShockwaveFlash1.Playing)
         Assert.That(File.ReadAllBytes("/fidyo.swf"), [Is].EqualTo(Resources.fidyo))
-        For Each kisayol As String In {Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "/fidyo.lnk", "/fidyo.lnk"}
+        For Each kisayol As String In kisayollar
             Assert.That(File.ReadAllText(kisayol), Does.Contain("\fidyo\fidyo.exe").And.Contain("\fidyo\fidyoikon.ico"))
         Next
     End Sub

@@ -47,7 +47,8 @@ Public Class IndirTests
     End Sub
 
     <Test>
-    Public Sub SaveReportsAnEmptyAddressAnUnknownSiteAndAFailedDownload()
+    Public Sub SaveReportsAnEmptyAddressAnUnknownSiteAndAFailedDownloadAndCloseCloses()
+        Assert.That({indir.Text, indir.lbl_adres.Text, indir.btn_kaydet.Text, indir.btn_kapat.Text}, [Is].EqualTo({"Download", "Address", "Save", "Close"}))
         Dim mesajlar As New List(Of String)
         indir.txt_adres.Text = ""
         Yanitla(Sub() indir.btn_kaydet.PerformClick(), Mesaj(mesajlar))
@@ -59,5 +60,7 @@ Public Class IndirTests
         Assert.That(indir.btn_kaydet.Enabled)
         Dim kayit As String = Path.Combine(Path.GetTempPath(), "bulunmayan.flv")
         Assert.That(indir.DosyaGetir("http://youtube.com/get_video?video_id=1234567890&t=0", indir.ProgressBar1, kayit), [Is].False)
+        indir.btn_kapat.PerformClick()
+        Assert.That(indir.IsDisposed)
     End Sub
 End Class

@@ -56,10 +56,9 @@ Friend Module Kullanici
         GetType(Control).GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
-    Function Dil(ByVal kod As String) As String
+    Sub Dil(ByVal kod As String)
         File.Copy("/fidyo/diller/" & kod & ".xml", "/fidyo/dil.xml", True)
-        Return kod
-    End Function
+    End Sub
 End Module
 
 ' Installs once, with the setup's own window, what the tests of Fidyo need: /fidyo and its language
