@@ -5,9 +5,14 @@ Public Class FidyoTests
     Private ana As Fidyo.Form1
     Private ReadOnly kisayollar() As String = {Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "/fidyo.lnk", "/fidyo.lnk"}
 
+    ' Where Fidyo writes its movies and playlist: the user's own application data folder.
+    Private Shared Function Yerel(ByVal ad As String) As String
+        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "fidyo", ad)
+    End Function
+
     <SetUp>
     Public Sub Ac()
-        For Each eski As String In kisayollar.Concat({"/fidyo.swf"})
+        For Each eski As String In kisayollar.Concat({Yerel("fidyo.swf")})
             File.Delete(eski)
         Next
         Dil("en_us")
@@ -27,9 +32,9 @@ Public Class FidyoTests
         Assert.That({ana.btn_play.Text, ana.btn_indir.Text, ana.btn_diller.Text, ana.btn_hakkinda.Text, ana.btn_kapat.Text}, [Is].EqualTo({"Play", "Download", "Languages", "About", "Close"}))
         Assert.That(ana.lbl_baslik.Text, [Is].EqualTo("Fidyo 2.0"))
         Assert.That(ana.lbl_baslik.Parent, [Is].SameAs(ana.resim_tepearka))
-        Assert.That(ana.AxShockwaveFlash1.Movie, [Is].EqualTo("\fidyo.swf"))
+        Assert.That(ana.AxShockwaveFlash1.Movie.Replace("\", "/"), [Is].EqualTo(Yerel("fidyo.swf")))
         Assert.That(ana.AxShockwaveFlash1.Playing)
-        Assert.That(File.ReadAllBytes("/fidyo.swf"), [Is].EqualTo(Resources.fidyo))
+        Assert.That(File.ReadAllBytes(Yerel("fidyo.swf")), [Is].EqualTo(Resources.fidyo))
         For Each kisayol As String In kisayollar
             Assert.That(File.ReadAllText(kisayol), Does.Contain("\fidyo\fidyo.exe").And.Contain("\fidyo\fidyoikon.ico"))
         Next
@@ -38,18 +43,18 @@ Public Class FidyoTests
     <Test>
     Public Sub PlayWritesThePlaylistAndSwitchesThePlayer()
         Dim klasor As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "fidyo-oynat")).FullName
-        Dim dosyalar() As String = {Path.Combine(klasor, "bir.flv"), Path.Combine(klasor, "iki.flv")}
+        Dim dosyalar() As String = {Path.Combine(klasor, "Tom & Jerry.flv"), Path.Combine(klasor, "iki.flv")}
         For Each d As String In dosyalar
             File.WriteAllBytes(d, New Byte() {})
         Next
         Yanitla(Sub() ana.btn_play.PerformClick(), DosyaSec(dosyalar))
 
         Assert.That({ana.Text, ana.lbl_baslik.Text}, [Is].EqualTo({"iki", "iki"}))
-        Dim klipler = XDocument.Load("/Clips.xml").Root.Elements("Clip")
+        Dim klipler = XDocument.Load(Yerel("Clips.xml")).Root.Elements("Clip")
         Assert.That(klipler.Select(Function(k) k.Element("Chemin").@value), [Is].EqualTo(dosyalar))
-        Assert.That(klipler.Select(Function(k) k.Element("Titre").@value), [Is].EqualTo({"bir", "iki"}))
-        Assert.That(File.ReadAllBytes("/Clips.swf"), [Is].EqualTo(Resources.clips))
-        Assert.That(ana.AxShockwaveFlash1.Movie, [Is].EqualTo("\Clips.swf"))
+        Assert.That(klipler.Select(Function(k) k.Element("Titre").@value), [Is].EqualTo({"Tom & Jerry", "iki"}))
+        Assert.That(File.ReadAllBytes(Yerel("Clips.swf")), [Is].EqualTo(Resources.clips))
+        Assert.That(ana.AxShockwaveFlash1.Movie.Replace("\", "/"), [Is].EqualTo(Yerel("Clips.swf")))
         Assert.That(ana.AxShockwaveFlash1.Playing)
     End Sub
 
@@ -57,16 +62,16 @@ Public Class FidyoTests
     Public Sub PlayShowsMesaj5AndKeepsTheMovieWhenThePlaylistCannotBeWritten()
         Dim flv As String = Path.Combine(Path.GetTempPath(), "bir.flv")
         File.WriteAllBytes(flv, New Byte() {})
-        File.Delete("/Clips.xml")
-        Directory.CreateDirectory("/Clips.xml")
+        File.Delete(Yerel("Clips.xml"))
+        Directory.CreateDirectory(Yerel("Clips.xml"))
         Dim mesajlar As New List(Of String)
         Try
             Yanitla(Sub() ana.btn_play.PerformClick(), DosyaSec(flv), Mesaj(mesajlar))
         Finally
-            Directory.Delete("/Clips.xml")
+            Directory.Delete(Yerel("Clips.xml"))
         End Try
         Assert.That(mesajlar, [Is].EqualTo({"The playlist could not be saved."}))
-        Assert.That(ana.AxShockwaveFlash1.Movie, [Is].EqualTo("\fidyo.swf"))
+        Assert.That(ana.AxShockwaveFlash1.Movie.Replace("\", "/"), [Is].EqualTo(Yerel("fidyo.swf")))
     End Sub
 
     <Test>
@@ -129,12 +134,12 @@ Public Class FidyoTests
         For Each kapatan As Action In {Sub() ana.btn_kapat.PerformClick(), Sub() Olay(ana.resim_kapa, "OnClick", EventArgs.Empty)}
             ana = MyProject.Forms.Form1
             ana.Show()
-            File.WriteAllText("/Clips.swf", "")
-            File.WriteAllText("/Clips.xml", "")
+            File.WriteAllText(Yerel("Clips.swf"), "")
+            File.WriteAllText(Yerel("Clips.xml"), "")
             kapatan()
             Assert.That(ana.IsDisposed)
-            Assert.That(File.Exists("/Clips.swf") OrElse File.Exists("/Clips.xml"), [Is].False)
-            Assert.That(File.Exists("/fidyo.swf"))
+            Assert.That(File.Exists(Yerel("Clips.swf")) OrElse File.Exists(Yerel("Clips.xml")), [Is].False)
+            Assert.That(File.Exists(Yerel("fidyo.swf")))
         Next
     End Sub
 End Class

@@ -47,7 +47,7 @@ Public Class IndirTests
     End Sub
 
     <Test>
-    Public Sub SaveReportsAnEmptyAddressAnUnknownSiteAndAFailedDownloadAndCloseCloses()
+    Public Sub SaveReportsAnEmptyAddressAnUnknownSiteAFailedDownloadAndAFailedLookupAndCloseCloses()
         Assert.That({indir.Text, indir.lbl_adres.Text, indir.btn_kaydet.Text, indir.btn_kapat.Text}, [Is].EqualTo({"Download", "Address", "Save", "Close"}))
         Dim mesajlar As New List(Of String)
         indir.txt_adres.Text = ""
@@ -55,8 +55,10 @@ Public Class IndirTests
         Kaydet("http://www.example.com/video/1234567890", Mesaj(mesajlar))
         ' The stand-in has no 1111111111.flv: the download answers 404.
         Kaydet("http://vids.myspace.com/index.cfm?videoid=1111111111", Mesaj(mesajlar))
+        ' Nor a page for it: the address lookup itself fails.
+        Kaydet("http://www.dailymotion.com/video/1111111111", Mesaj(mesajlar))
 
-        Assert.That(mesajlar, [Is].EqualTo({"Enter an address.", "This site is not supported.", "The download failed."}))
+        Assert.That(mesajlar, [Is].EqualTo({"Enter an address.", "This site is not supported.", "The download failed.", "The download failed."}))
         Assert.That(indir.btn_kaydet.Enabled)
         Dim kayit As String = Path.Combine(Path.GetTempPath(), "bulunmayan.flv")
         Assert.That(indir.DosyaGetir("http://youtube.com/get_video?video_id=1234567890&t=0", indir.ProgressBar1, kayit), [Is].False)

@@ -55,7 +55,9 @@ Public Class Form1
 
         Dim adres As New Uri("http://ads.example/reklamlar/alt_1.aspx?versiyon=2.0&dil=" & diloku.item("dosyaadi"))
         wb_reklam.Url = adres
-        sistemyolu = Environment.GetFolderPath(Environment.SpecialFolder.System)
+        ' The movies and the playlist go to the user's own folder, which needs no administrator rights.
+        sistemyolu = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "fidyo")
+        Directory.CreateDirectory(sistemyolu)
         ' fidyo.swf is written out from resources on every load, replacing any earlier copy.
         Dim dosya As New FileStream(sistemyolu & "\fidyo.swf", FileMode.Create, FileAccess.Write)
         dosya.Write(My.Resources.fidyo, 0, My.Resources.fidyo.Length)
@@ -90,13 +92,13 @@ Public Class Form1
                 Me.Text = dosyadial(flvac.FileNames(zmd))
                 lbl_baslik.Text = dosyadial(flvac.FileNames(zmd))
 
-                clipsxml &= "<Clip><Chemin value=" & Chr(34) & flvac.FileNames(zmd) & Chr(34) & "/><Titre value=" & Chr(34) & dosyadial(flvac.FileNames(zmd)) & Chr(34) & "/></Clip>"
+                clipsxml &= "<Clip><Chemin value=" & Chr(34) & Security.SecurityElement.Escape(flvac.FileNames(zmd)) & Chr(34) & "/><Titre value=" & Chr(34) & Security.SecurityElement.Escape(dosyadial(flvac.FileNames(zmd))) & Chr(34) & "/></Clip>"
 
 
             Next
             clipsxml &= "</Play_list>"
 
-            ' Clips.xml is written next to Clips.swf, in the same system folder.
+            ' Clips.xml is written next to Clips.swf, in the same folder.
             Dim dosya As New FileStream(sistemyolu & "\Clips.swf", FileMode.Create, FileAccess.Write)
             dosya.Write(My.Resources.clips, 0, My.Resources.clips.Length)
             dosya.Dispose()

@@ -32,32 +32,37 @@ Public Class indir
             If kaydet.ShowDialog = Windows.Forms.DialogResult.OK Then
                 kayityeri = kaydet.FileName.ToString
 
-                Select Case site
-                    Case "youtube"
-                        ' The button stays disabled while the download runs, because DoEvents lets
-                        ' clicks through during it.
-                        btn_kaydet.Enabled = False
-                        hatavar = DosyaGetir(youtube(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
-                    Case "google"
-                        btn_kaydet.Enabled = False
-                        hatavar = DosyaGetir(google(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
-                    Case "metacafe"
-                        btn_kaydet.Enabled = False
-                        hatavar = DosyaGetir(metacafe(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
-                    Case "dailymotion"
-                        btn_kaydet.Enabled = False
-                        hatavar = DosyaGetir(dailymotion(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
-                    Case "break"
-                        btn_kaydet.Enabled = False
-                        hatavar = DosyaGetir([break](txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
-                    Case "myspace"
-                        btn_kaydet.Enabled = False
-                        hatavar = DosyaGetir(myspace(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
-                    Case Else
-                        desteklenmeyen = True
-                        MsgBox(diloku.item("mesaj1"))
-                        hatavar = False
-                End Select
+                Try
+                    Select Case site
+                        Case "youtube"
+                            ' The button stays disabled while the download runs, because DoEvents lets
+                            ' clicks through during it.
+                            btn_kaydet.Enabled = False
+                            hatavar = DosyaGetir(youtube(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                        Case "google"
+                            btn_kaydet.Enabled = False
+                            hatavar = DosyaGetir(google(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                        Case "metacafe"
+                            btn_kaydet.Enabled = False
+                            hatavar = DosyaGetir(metacafe(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                        Case "dailymotion"
+                            btn_kaydet.Enabled = False
+                            hatavar = DosyaGetir(dailymotion(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                        Case "break"
+                            btn_kaydet.Enabled = False
+                            hatavar = DosyaGetir([break](txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                        Case "myspace"
+                            btn_kaydet.Enabled = False
+                            hatavar = DosyaGetir(myspace(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                        Case Else
+                            desteklenmeyen = True
+                            MsgBox(diloku.item("mesaj1"))
+                            hatavar = False
+                    End Select
+                Catch
+                    ' A lookup that fails (no page, or no address in it) is a failed download.
+                    hatavar = False
+                End Try
 
                 ' DosyaGetir returns True when the whole body was written and False when anything
                 ' threw, so mesaj2 follows a finished download and mesaj3 a failed one.
@@ -300,9 +305,9 @@ Public Class indir
         Application.DoEvents()
 
         Dim cevap As HttpWebResponse = CType(istek.GetResponse, HttpWebResponse)
-        Dim okuyucum As StreamReader
+        Dim okuyucum As StreamReader = Nothing
 
-        If cevap.Cookies.Count > 0 Then
+        If oCookies.Count = 0 Then
             oCookies = cevap.Cookies
         Else
             Application.DoEvents()
@@ -310,7 +315,7 @@ Public Class indir
                 Dim eslesti As Boolean = False
                 For Each oEski As Cookie In oCookies
                     If oEski.Name = cerez.Name Then
-                        oEski.Value = cerez.Name
+                        oEski.Value = cerez.Value
                         eslesti = True
                         Exit For
                     End If
@@ -319,16 +324,19 @@ Public Class indir
             Next
         End If
 
-        ' Code page 1252 is used unless the response names an encoding.
-        enc = Encoding.GetEncoding(1252)
-        If cevap.ContentEncoding.Length > 0 Then enc = Encoding.GetEncoding(cevap.ContentEncoding)
-        okuyucum = New StreamReader(cevap.GetResponseStream, enc)
-        kaynak = okuyucum.ReadToEnd()
-        ' The caller gets the final address after redirects; youtube and dailymotion parse this
-        ' address, not the page body.
-        sonadres = cevap.ResponseUri.ToString()
-        okuyucum.Close()
-        cevap.Close()
+        Try
+            ' Code page 1252 is used unless the response's content type names a character set.
+            enc = Encoding.GetEncoding(1252)
+            If InStr(LCase(cevap.ContentType), "charset=") > 0 Then enc = Encoding.GetEncoding(cevap.CharacterSet)
+            okuyucum = New StreamReader(cevap.GetResponseStream, enc)
+            kaynak = okuyucum.ReadToEnd()
+            ' The caller gets the final address after redirects; youtube and dailymotion parse this
+            ' address, not the page body.
+            sonadres = cevap.ResponseUri.ToString()
+        Finally
+            If okuyucum IsNot Nothing Then okuyucum.Close()
+            cevap.Close()
+        End Try
 
         Return kaynak
     End Function
@@ -342,10 +350,10 @@ Public Class indir
 
         Application.DoEvents()
 
+        Dim Cevap As HttpWebResponse = Nothing
         Try
             Application.DoEvents()
             Dim Istek As HttpWebRequest
-            Dim Cevap As HttpWebResponse
             Dim RequestStream As Stream
             Dim NewCookie As New CookieContainer()
 
@@ -398,6 +406,7 @@ Public Class indir
             Return True
         Catch
             fs.Close()
+            If Cevap IsNot Nothing Then Cevap.Close()
 
             Return False
         End Try

@@ -18,7 +18,7 @@ Public Class diloku
                     For i As Integer = 0 To DS.Tables(0).Rows.Count - 1
                         ' A key already holding non-empty text keeps its first text.
                         If (Len(fHashTable.Item(DS.Tables(0).Rows(i).Item(0).ToString)) = 0) Then
-                            fHashTable.Add(DS.Tables(0).Rows(i).Item(0).ToString, DS.Tables(0).Rows(i).Item(1).ToString)
+                            fHashTable.Item(DS.Tables(0).Rows(i).Item(0).ToString) = DS.Tables(0).Rows(i).Item(1).ToString
                         End If
                     Next
                 End If
