@@ -5,11 +5,6 @@ Public Class FidyoTests
     Private ana As Fidyo.Form1
     Private ReadOnly kisayollar() As String = {Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "/fidyo.lnk", "/fidyo.lnk"}
 
-    ' Where Fidyo writes its movies and playlist: the user's own application data folder.
-    Private Shared Function Yerel(ByVal ad As String) As String
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "fidyo", ad)
-    End Function
-
     <SetUp>
     Public Sub Ac()
         For Each eski As String In kisayollar.Concat({Yerel("fidyo.swf")})

@@ -56,6 +56,11 @@ Friend Module Kullanici
         GetType(Control).GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
+    ' Where Fidyo writes its movies and playlist: the user's own application data folder.
+    Function Yerel(ByVal ad As String) As String
+        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "fidyo", ad)
+    End Function
+
     Sub Dil(ByVal kod As String)
         File.Copy("/fidyo/diller/" & kod & ".xml", "/fidyo/dil.xml", True)
     End Sub

@@ -31,8 +31,7 @@ Public Class KurulumTests
     Public Sub LanguageButtonWritesDilXmlAndStartsFidyo()
         ' As the README starts the setup: the started program finds its DLLs beside it in /fidyo.
         Environment.SetEnvironmentVariable("MONO_PATH", "/fidyo")
-        Dim swf As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "fidyo", "fidyo.swf")
-        File.Delete(swf)
+        File.Delete(Yerel("fidyo.swf"))
         Dim kurulum As New fidyo_setup.Form1
         kurulum.Show()
         kurulum.Controls.OfType(Of Button)().First(Function(b) b.Text = "Türkçe").PerformClick()
@@ -41,13 +40,13 @@ Public Class KurulumTests
         Assert.That(File.ReadAllBytes("/fidyo/dil.xml"), [Is].EqualTo(File.ReadAllBytes("/fidyo/diller/tr.xml")))
         ' The started Fidyo's main window writes fidyo.swf as it loads; then the program is ended.
         For i As Integer = 1 To 200
-            If File.Exists(swf) Then Exit For
+            If File.Exists(Yerel("fidyo.swf")) Then Exit For
             Threading.Thread.Sleep(100)
         Next
         Dim baslayan As String = Directory.GetDirectories("/proc").FirstOrDefault(Function(d) KomutSatiri(d).Contains("\fidyo\fidyo.exe"))
         If baslayan IsNot Nothing Then Process.GetProcessById(CInt(Path.GetFileName(baslayan))).Kill()
         Assert.That(baslayan, [Is].Not.Null)
-        Assert.That(File.Exists(swf))
+        Assert.That(File.Exists(Yerel("fidyo.swf")))
     End Sub
 
     ' A process's command line, or "" where it has none or has ended.
