@@ -87,30 +87,30 @@ Public Class Form1
         txtkaydet(My.Resources.zh_cn, yol & "diller\zh_cn.xml")
         txtkaydet(My.Resources.zh_tw, yol & "diller\zh_tw.xml")
 
-        Dim DnsDirectory As New DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\fidyo\diller\")
-        Dim DnsFiles As FileInfo() = DnsDirectory.GetFiles
+        Dim DilKlasoru As New DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\fidyo\diller\")
+        Dim DilDosyalari As FileInfo() = DilKlasoru.GetFiles
 
-        For Each DnsFile As FileInfo In DnsFiles
+        For Each DilDosyasi As FileInfo In DilDosyalari
             ' The slot is counted before the row check, so a file whose first table has no rows
             ' leaves an empty gap.
             BCount += 1
 
 
             Dim ds As New DataSet
-            ds.ReadXml(DnsFile.FullName)
+            ds.ReadXml(DilDosyasi.FullName)
             If ds.Tables(0).Rows.Count > 0 Then
                 ' The second column of the first row is used as the button caption.
-                Addbutton(ds.Tables(0).Rows(0).Item(1).ToString, DnsFile.FullName)
+                Addbutton(ds.Tables(0).Rows(0).Item(1).ToString, DilDosyasi.FullName)
             End If
             ds.Dispose()
 
         Next
         ' Sizing counts every file in the folder, including any left by an earlier run. Sixteen
         ' files give a height of 16 * 32 + 40 = 552. Above 32 files the designer size stays.
-        If DnsDirectory.GetFiles.Length <= 16 Then
+        If DilKlasoru.GetFiles.Length <= 16 Then
             Me.Width = 220
-            Me.Height = (DnsDirectory.GetFiles.Length * 32) + 40
-        ElseIf DnsDirectory.GetFiles.Length <= 32 Then
+            Me.Height = (DilKlasoru.GetFiles.Length * 32) + 40
+        ElseIf DilKlasoru.GetFiles.Length <= 32 Then
             Me.Width = 440
         End If
     End Sub
@@ -118,11 +118,11 @@ Public Class Form1
     ''' Returns False instead of throwing when the file cannot be written.
     ''' </summary>
     Function txtkaydet(ByVal strData As String, ByVal FullPath As String) As Boolean
-        Dim objReader As StreamWriter
+        Dim objWriter As StreamWriter
         Try
-            objReader = New StreamWriter(FullPath)
-            objReader.Write(strData)
-            objReader.Close()
+            objWriter = New StreamWriter(FullPath)
+            objWriter.Write(strData)
+            objWriter.Close()
             Return True
         Catch Ex As Exception
             Return False
