@@ -5,8 +5,8 @@ Public Class diller
     Private _MouseDown As Boolean
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
         MyBase.OnMouseDown(e)
-        Dim mayus As Boolean = True
-        If mayus Then
+        Dim Move As Boolean = True
+        If Move Then
             _StartXY = Control.MousePosition
             _MouseDown = True
         End If
@@ -80,7 +80,7 @@ Public Class diller
             Dim ds As New DataSet()
             ds.ReadXml(dra.FullName)
             If (ds.Tables(0).Rows.Count > 0) Then
-                Addbutton(CStr(ds.Tables(0).Rows(0).Item(1).ToString), dra.FullName)
+                Addbutton(ds.Tables(0).Rows(0).Item(1).ToString, dra.FullName)
             End If
             ds.Dispose()
         Next

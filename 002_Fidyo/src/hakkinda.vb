@@ -77,9 +77,9 @@ Public Class hakkinda
     End Sub
 
     Private Sub hakkinda_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim diller As New cokdil.diloku(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\fidyo\dil.xml") ' dil dosyasının yolu
-        btn_kapat.Text = diller.item("kapat")
-        lbl_hakkinda.Text = diller.item("hakkindametin")
+        Dim diloku As New cokdil.diloku(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\fidyo\dil.xml") ' dil dosyasının yolu
+        btn_kapat.Text = diloku.item("kapat")
+        lbl_hakkinda.Text = diloku.item("hakkindametin")
 
     End Sub
 End Class
