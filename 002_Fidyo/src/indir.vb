@@ -30,7 +30,7 @@ Public Class indir
             kaydet.CheckPathExists = True
 
             If kaydet.ShowDialog = Windows.Forms.DialogResult.OK Then
-                kayityeri = kaydet.FileName.ToString
+                kayityeri = kaydet.FileName
 
                 Try
                     Select Case site
@@ -38,22 +38,22 @@ Public Class indir
                             ' The button stays disabled while the download runs, because DoEvents lets
                             ' clicks through during it.
                             btn_kaydet.Enabled = False
-                            hatavar = DosyaGetir(youtube(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                            hatavar = DosyaGetir(youtube(txt_adres.Text), ProgressBar1, kaydet.FileName)
                         Case "google"
                             btn_kaydet.Enabled = False
-                            hatavar = DosyaGetir(google(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                            hatavar = DosyaGetir(google(txt_adres.Text), ProgressBar1, kaydet.FileName)
                         Case "metacafe"
                             btn_kaydet.Enabled = False
-                            hatavar = DosyaGetir(metacafe(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                            hatavar = DosyaGetir(metacafe(txt_adres.Text), ProgressBar1, kaydet.FileName)
                         Case "dailymotion"
                             btn_kaydet.Enabled = False
-                            hatavar = DosyaGetir(dailymotion(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                            hatavar = DosyaGetir(dailymotion(txt_adres.Text), ProgressBar1, kaydet.FileName)
                         Case "break"
                             btn_kaydet.Enabled = False
-                            hatavar = DosyaGetir([break](txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                            hatavar = DosyaGetir([break](txt_adres.Text), ProgressBar1, kaydet.FileName)
                         Case "myspace"
                             btn_kaydet.Enabled = False
-                            hatavar = DosyaGetir(myspace(txt_adres.Text), ProgressBar1, kaydet.FileName.ToString)
+                            hatavar = DosyaGetir(myspace(txt_adres.Text), ProgressBar1, kaydet.FileName)
                         Case Else
                             desteklenmeyen = True
                             MsgBox(diloku.item("mesaj1"))
@@ -146,7 +146,7 @@ Public Class indir
     Function metacafe(ByVal adres As String) As String
         Dim adres_ As String = Replace(adres, "http://", "")
         Dim parcalar() As String = adres_.Split("/")
-        Dim id As String = parcalar(2).ToString
+        Dim id As String = parcalar(2)
         parcalar = Nothing
         Dim newkaynak As String = getir("http://www.metacafe.com/fplayer.php?t=embedded&fs=n&itemID=" & id)
         Dim vidkaynak As String
@@ -208,11 +208,11 @@ Public Class indir
         Dim videokaynak As String
         Dim gurl As String
 
-        If InStr(tempdocid(1).ToString, "&") > 0 Then
-            tempdocid = Split(tempdocid(1).ToString, "&")
-            docid = tempdocid(0).ToString
+        If InStr(tempdocid(1), "&") > 0 Then
+            tempdocid = Split(tempdocid(1), "&")
+            docid = tempdocid(0)
         Else
-            docid = tempdocid(1).ToString
+            docid = tempdocid(1)
         End If
         tempdocid = Nothing
 
@@ -233,7 +233,7 @@ Public Class indir
 
         Dim yenidurum As String = Replace(adres, "http://", "")
         Dim parca() As String = yenidurum.Split("/")
-        Dim isim As String = parca(parca.Length - 1).ToString
+        Dim isim As String = parca(parca.Length - 1)
         isim = Replace(isim, ".html", "")
         parca = Nothing
         Dim kaynak As String = getir(adres)
@@ -241,12 +241,10 @@ Public Class indir
         Dim dosyaadresi As String
         Dim url As String
 
-        videoid = kaynak
         videoid = Regex.Matches(kaynak, "sGlobalFileName='(.|\n)*?'")(0).ToString
         videoid = Replace(videoid, "sGlobalFileName='", "")
         videoid = Replace(videoid, "'", "")
 
-        dosyaadresi = kaynak
         dosyaadresi = Regex.Matches(kaynak, "sGlobalContentFilePath='(.|\n)*?'")(0).ToString
         dosyaadresi = Replace(dosyaadresi, "sGlobalContentFilePath='", "")
         dosyaadresi = Replace(dosyaadresi, "'", "")
@@ -354,7 +352,7 @@ Public Class indir
         Try
             Application.DoEvents()
             Dim Istek As HttpWebRequest
-            Dim RequestStream As Stream
+            Dim ResponseStream As Stream
             Dim NewCookie As New CookieContainer()
 
             Istek = CType(HttpWebRequest.Create(sURL), HttpWebRequest)
@@ -363,7 +361,7 @@ Public Class indir
             Istek.UserAgent = "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.1; Q312461; .NET CLR 1.0.3705)"
             Istek.CookieContainer = NewCookie
             Cevap = CType(Istek.GetResponse, HttpWebResponse)
-            RequestStream = Istek.GetResponse.GetResponseStream
+            ResponseStream = Istek.GetResponse.GetResponseStream
 
             Dim readBytes As Int32
 
@@ -373,7 +371,7 @@ Public Class indir
             ' the same way.
             pProgress.Maximum = CInt(Cevap.ContentLength)
             Do
-                readBytes = RequestStream.Read(read, 0, _
+                readBytes = ResponseStream.Read(read, 0, _
                     read.Length)
                 scaricato = scaricato + readBytes
 
@@ -400,7 +398,7 @@ Public Class indir
 
             scaricato = 0
 
-            RequestStream.Close()
+            ResponseStream.Close()
             fs.Close()
 
             Return True
