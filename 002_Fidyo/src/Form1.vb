@@ -9,10 +9,8 @@ Public Class Form1
     ''' </summary>
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseDown(e)
-        If True Then
-            _StartXY = MousePosition
-            _MouseDown = True
-        End If
+        _StartXY = MousePosition
+        _MouseDown = True
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -155,10 +153,8 @@ Public Class Form1
     ''' </summary>
     Private Sub resim_tepearka_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles resim_tepearka.MouseDown
         MyBase.OnMouseDown(e)
-        If True Then
-            _StartXY = MousePosition
-            _MouseDown = True
-        End If
+        _StartXY = MousePosition
+        _MouseDown = True
     End Sub
 
     Private Sub resim_tepearka_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles resim_tepearka.MouseMove
@@ -186,12 +182,10 @@ Public Class Form1
         Me.Close()
     End Sub
     Public Function dosyadial(ByVal yol As String) As String
-        Dim tmp As String = yol
         ' This keeps the text after the last backslash or slash and removes every case-sensitive
         ' ".flv": "C:\v\a.flv" and "/v/a.flv" give "a".
-        Dim ayir() As String = tmp.Split("\"c, "/"c)
-        tmp = ayir(ayir.Length - 1).Replace(".flv", "")
-        Return tmp
+        Dim ayir() As String = yol.Split("\"c, "/"c)
+        Return ayir(ayir.Length - 1).Replace(".flv", "")
     End Function
 
     Private Sub btn_kapat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_kapat.Click
